@@ -30,7 +30,7 @@ Public Class frmMain
     Dim docSP As New XmlDocument
     Dim pathDefaultPkeys As String = "C:\fp\datadir\pkeys\default.pkeys.xml"
     Dim defaultConfig As String = Nothing
-    Dim TPconfig As String = Nothing
+    Public TPconfig As String = Nothing
 
     Private Const LOCALE_SYSTEM_DEFAULT As Integer = 2048
     Private Declare Function SetLocaleInfo Lib "kernel32" Alias "SetLocaleInfoA" (ByVal Locale As Integer, ByVal LCType As Integer, ByVal lpLCData As String) As Boolean
@@ -197,15 +197,15 @@ Public Class frmMain
                 ' The temporary file is written in the current working directory. intl.cpl with
                 ' /f: applies the regional settings it holds without user input.
                 Dim wintlXP As New StreamWriter("galileo_tmp330887.txt")
-                wintlXP.Write(txtDateFormatXML.Text)
+                wintlXP.Write(txtDateFormatXMLXP.Text)
                 wintlXP.Close()
-                Shell("rundll32 shell32, Control_RunDLL intl.cpl,,/f:""galileo_tmp330887.txt""", AppWinStyle.MinimizedFocus)
+                Shell("rundll32 shell32, Control_RunDLL intl.cpl,,/f:""galileo_tmp330887.txt""", AppWinStyle.MinimizedFocus, True)
                 System.IO.File.Delete("galileo_tmp330887.txt")
             Case 6 'Vista, win7
                 Dim wintl As New StreamWriter("galileo_tmp330888.xml")
                 wintl.Write(txtDateFormatXML.Text)
                 wintl.Close()
-                Shell("control.exe intl.cpl,,/f:""galileo_tmp330888.xml""", AppWinStyle.MinimizedFocus)
+                Shell("control.exe intl.cpl,,/f:""galileo_tmp330888.xml""", AppWinStyle.MinimizedFocus, True)
                 System.IO.File.Delete("galileo_tmp330888.xml")
             Case Else
                 MessageBox.Show("Error:Unsupport Operating System")
