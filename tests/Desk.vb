@@ -9,12 +9,12 @@ Imports QuickCommandsUpdate
 
 ''' <summary>
 ''' Lays each test's scratch copy of stubs/desk and points the program's folders at it, as
-''' start.sh does. Mono reads MONO_REGISTRY_PATH once, so the registry is one scratch copy for the
+''' start.sh does. Mono reads MONO_REGISTRY_PATH once, so the registry is one scratch folder for the
 ''' run and each test sets the terminal's Version in it.
 ''' </summary>
 Public Module Desk
     Private ReadOnly Stubs As String = FindStubs(AppDomain.CurrentDomain.BaseDirectory)
-    Private ReadOnly Registry As String = CopyTree(Path.Combine(Stubs, "registry"), NewFolder())
+    Private ReadOnly RegistryFolder As String = NewFolder()
 
     Private Function FindStubs(folder As String) As String
         Do Until Directory.Exists(Path.Combine(folder, "stubs", "desk"))
@@ -36,22 +36,19 @@ Public Module Desk
         Return target
     End Function
 
-    ''' <summary>Lays a new desk, makes it the current folder and sets the Version (Nothing: none).</summary>
-    Public Function Lay(version As String) As String
+    ''' <summary>
+    ''' Lays a new desk, makes it the current folder and sets the Version (Nothing: none), then makes
+    ''' frmMain as the program does and shows it, which loads it.
+    ''' </summary>
+    Public Function Open(version As String) As frmMain
         Dim folder As String = CopyTree(Stubs, NewFolder())
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Registry)
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", RegistryFolder)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(folder, "config"))
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(folder, "data"))
         Environment.CurrentDirectory = folder
-        Using key As RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Travelport\Smartpoint")
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Travelport\Smartpoint")
             If version Is Nothing Then key.DeleteValue("Version", False) Else key.SetValue("Version", version)
         End Using
-        Return folder
-    End Function
-
-    ''' <summary>Lays a desk, then makes frmMain as the program does and shows it, which loads it.</summary>
-    Public Function Open(version As String) As frmMain
-        Lay(version)
         Dim form As New frmMain()
         form.Show()
         Application.DoEvents()
