@@ -125,9 +125,9 @@ Public Class frmMain
             Case 5 'XP
                 'Write and overwrite Appdata folder
                 Dim wQCCatAppData As New StreamWriter(AppDataQCCat)
-                Dim wQCTriAppData As New StreamWriter(AppDataQCTri)
                 wQCCatAppData.Write(txtQuickCommandsCategories.Text)
                 wQCCatAppData.Close()
+                Dim wQCTriAppData As New StreamWriter(AppDataQCTri)
                 ' Versions below 7 get the SP6 triggers, including 0 when the version could not be
                 ' read.
                 If SPVerNum < 7 Then
@@ -140,17 +140,17 @@ Public Class frmMain
 
                 'If Smartpoint is Roaming Profile, need to change the ProgramFiles txt file.
                 Dim wQCCatProgramFiles As New StreamWriter(ProgramFilesQCCat)
-                Dim wQCTriProgramFiles As New StreamWriter(ProgramFilesQCTri)
                 wQCCatProgramFiles.Write(txtQuickCommandsCategories.Text)
                 wQCCatProgramFiles.Close()
-                wQCTriProgramFiles.Write(txtQuickCommandsTriggersSP6.Text)
+                Dim wQCTriProgramFiles As New StreamWriter(ProgramFilesQCTri)
+                wQCTriProgramFiles.Write(If(SPVerNum < 7, txtQuickCommandsTriggersSP6.Text, txtQuickCommandsTriggersSP7.Text))
                 wQCTriProgramFiles.Close()
 
             Case 6 'Vista, win7
                 Dim wQCCatAppData As New StreamWriter(AppDataQCCat)
-                Dim wQCTriAppData As New StreamWriter(AppDataQCTri)
                 wQCCatAppData.Write(txtQuickCommandsCategories.Text)
                 wQCCatAppData.Close()
+                Dim wQCTriAppData As New StreamWriter(AppDataQCTri)
                 If SPVerNum < 7 Then
                     wQCTriAppData.Write(txtQuickCommandsTriggersSP6.Text)
                     wQCTriAppData.Close()
@@ -216,7 +216,7 @@ Public Class frmMain
         'Deleting PKeys XML
         Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Travelport" & _
                              "\0350.00.PKeys\user.config"
-        Dim pathXP As String = "C:\Program Files\Travelport\Smartpoint\0350.00.Pkeys"
+        Dim pathXP As String = "C:\Program Files\Travelport\Smartpoint\0350.00.Pkeys\user.config"
         Select Case Environment.OSVersion.Version.Major
             Case 5
                 If My.Computer.FileSystem.FileExists(pathXP) = True Then
