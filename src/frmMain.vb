@@ -16,8 +16,8 @@ Public Class frmMain
     Dim ProgramFiles As String = "c:\Program Files"
     Dim SPVer As String
     Dim SPVerNum As Decimal
-    Dim userProfile As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
-    Dim confSP As String = userProfile & "\Travelport\0350.00.PKeys\user.config"
+    Dim localAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+    Dim confSP As String = localAppData & "\Travelport\0350.00.PKeys\user.config"
     Dim confGD As String = "C:\fp\datadir\WSTN\focalpoint.config.xml"
     Dim xpathGDPkeyNode As String = "//focalpoint.config/components/component/component_data/DefaultPKeys"
     Dim xpathSPPkeyNode As String = "//configuration/userSettings/Travelport.Smartpoint.Plugins.PKeys.Properties.Settings/" & _
@@ -283,7 +283,7 @@ Public Class frmMain
         Dim XPFilePath As String
         Dim Win7FilePath As String = AppData & "\Travelport\Calendar\CalendarData.xml"
         XPFilePath = ProgramFiles & "\Travelport\Smartpoint\CalendarData.xml"
-        Dim XPDirPath As String = AppData & "\Travelport\Calendar"
+        Dim Win7DirPath As String = AppData & "\Travelport\Calendar"
         Select Case Environment.OSVersion.Version.Major
             Case 5
                 Dim wHoliday As New StreamWriter(XPFilePath)
@@ -293,8 +293,8 @@ Public Class frmMain
             Case 6
                 ' StreamWriter does not create folders, so the Calendar folder is made first. The
                 ' XP branch makes none, so its Program Files folder must already exist.
-                If IO.Directory.Exists(XPDirPath) = False Then
-                    IO.Directory.CreateDirectory(XPDirPath)
+                If IO.Directory.Exists(Win7DirPath) = False Then
+                    IO.Directory.CreateDirectory(Win7DirPath)
                 End If
                 Dim wHoliday As New StreamWriter(Win7FilePath)
                 wHoliday.Write(txtHKHoliday.Text)
@@ -306,19 +306,19 @@ Public Class frmMain
     End Sub
 
     Public Sub TaiwanHolidayCalendar()
-        Dim win7DirPath As String = AppData & "\Travelport\Calendar\CalendarData.xml"
+        Dim win7FilePath As String = AppData & "\Travelport\Calendar\CalendarData.xml"
         Dim winXPFilePath As String = ProgramFiles & "\Travelport\Smartpoint\CalendarData.xml"
-        Dim winXPDirPath As String = AppData & "\Travelport\Calendar"
+        Dim win7DirPath As String = AppData & "\Travelport\Calendar"
         Select Case Environment.OSVersion.Version.Major
             Case 5
                 Dim wHoliday As New StreamWriter(winXPFilePath)
                 wHoliday.Write(txtTaiwanHoliday.Text)
                 wHoliday.Close()
             Case 6
-                If IO.Directory.Exists(winXPDirPath) = False Then
-                    IO.Directory.CreateDirectory(winXPDirPath)
+                If IO.Directory.Exists(win7DirPath) = False Then
+                    IO.Directory.CreateDirectory(win7DirPath)
                 End If
-                Dim wHoliday As New StreamWriter(win7DirPath)
+                Dim wHoliday As New StreamWriter(win7FilePath)
                 wHoliday.Write(txtTaiwanHoliday.Text)
                 wHoliday.Close()
 
