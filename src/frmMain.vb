@@ -238,8 +238,6 @@ Public Class frmMain
 
     Public Sub DefaultPKeyXML()
         'FP PKey section
-        Dim GDPkey As XmlNode = Nothing
-        Dim SPPkey As XmlNode = Nothing
         ' The default pkeys file is only created when missing. An existing file is never
         ' overwritten with txtDefaultPkeys.
         If File.Exists(pathDefaultPkeys) = False Then
@@ -258,9 +256,8 @@ Public Class frmMain
         Try
             'Get current FP Config
             docGD.Load(confGD)
-            ' A missing DefaultPKeys node makes SelectSingleNode return Nothing, so the next line
-            ' throws.
-            GDPkey = docGD.SelectSingleNode(xpathGDPkeyNode)
+            ' A missing DefaultPKeys node makes SelectSingleNode return Nothing, so reading its
+            ' InnerText throws.
             txtGDCurrentValue.Text = docGD.SelectSingleNode(xpathGDPkeyNode).InnerText
         Catch ex As Exception
             Throw New Exception(ex.ToString)
@@ -270,7 +267,6 @@ Public Class frmMain
             ' An empty DefaultPKeys value is set to the path of the default pkeys file, not to its
             ' contents.
             Try
-                Dim newFPPkey As XmlNode = Nothing
                 docGD.SelectSingleNode(xpathGDPkeyNode).InnerText = pathDefaultPkeys
                 docGD.Save(confGD)
             Catch ex As Exception
@@ -329,7 +325,6 @@ Public Class frmMain
 
     Public Sub updateGDPKeys()
         Try
-            Dim newFPPkeyNode As XmlNode = Nothing
             ' Needs docGD to have been loaded by DefaultPKeyXML first. Otherwise SelectSingleNode
             ' returns Nothing and the assignment throws.
             docGD.SelectSingleNode(xpathGDPkeyNode).InnerText = TPconfig
