@@ -55,14 +55,14 @@ Public Class frmMain
             ' every action except the install checkbox is disabled.
             If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Travelport\Smartpoint", _
                    "Version", Nothing) <> Nothing Then
-                SPVer = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Travelport\" & _
-                                   "Smartpoint", "Version", Nothing))
+                SPVer = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Travelport\Smartpoint", _
+                                   "Version", Nothing))
                 lblSmartpointVersion.Text = lblSmartpointVersion.Text & " " & SPVer
             Else
                 If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Travelport\Smartpoint\", _
                         "Version", Nothing) <> Nothing Then
-                    SPVer = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Travelport\" & _
-                                       "Smartpoint\", "Version", Nothing))
+                    SPVer = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Travelport\Smartpoint\", _
+                                       "Version", Nothing))
                     lblSmartpointVersion.Text = lblSmartpointVersion.Text & " " & SPVer
                 Else
                     lblSmartpointVersion.Text = lblSmartpointVersion.Text & " Not installed!"
@@ -172,9 +172,8 @@ Public Class frmMain
         Dim doc As New XmlDocument
         doc.XmlResolver = Nothing
         doc.Load(confSPPath)
-        Dim HideDesktopNode As XmlNode = doc.SelectSingleNode("/configuration/userSettings/Travelport.Smartpoint.Properties" & _
-                                                              ".Settings/setting[@name=""HideDesktop""][@serializeAs=""Stri" & _
-                                                              "ng""]/value")
+        Dim HideDesktopNode As XmlNode = doc.SelectSingleNode("/configuration/userSettings/Travelport.Smartpoint.Properties.Settings/" & _
+                                                              "setting[@name=""HideDesktop""][@serializeAs=""String""]/value")
         ' Expects the value element to already hold a text child, which is replaced with "True".
         If Not HideDesktopNode Is Nothing Then
             HideDesktopNode.ChildNodes.Item(0).InnerText = "True"
@@ -214,8 +213,8 @@ Public Class frmMain
 
     Public Sub DeletePKeyXML()
         'Deleting PKeys XML
-        Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Travelport" & _
-                             "\0350.00.PKeys\user.config"
+        Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & _
+                             "\Travelport\0350.00.PKeys\user.config"
         Dim pathXP As String = "C:\Program Files\Travelport\Smartpoint\0350.00.Pkeys\user.config"
         Select Case Environment.OSVersion.Version.Major
             Case 5
