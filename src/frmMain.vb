@@ -118,9 +118,9 @@ Public Class frmMain
     End Sub
 
     Public Sub UpdateQuickCommands()
-    ' Major version 5 is XP and 6 is Vista or 7. Any other value writes nothing and only shows a
-    ' message.
-    Select Case Environment.OSVersion.Version.Major
+        ' Major version 5 is XP and 6 is Vista or 7. Any other value writes nothing and only shows a
+        ' message.
+        Select Case Environment.OSVersion.Version.Major
 
             Case 5 'XP
                 'Write and overwrite Appdata folder
@@ -320,7 +320,7 @@ Public Class frmMain
             Case Else
                 MessageBox.Show("Error:Unsupport Operating System")
         End Select
-        End Sub
+    End Sub
 
     Public Sub updateGDPKeys()
         Try
